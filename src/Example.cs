@@ -564,7 +564,7 @@ namespace ExampleForUsingUserTable
 			// 
 			// ustExample
 			// 
-			this.ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.prefer_column;
+			this.ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.PreferColumn;
 			this.ustExample.GridColor = System.Drawing.Color.Black;
 			this.ustExample.LicenseKey = null;
 			this.ustExample.Location = new System.Drawing.Point(264, 48);
@@ -575,6 +575,7 @@ namespace ExampleForUsingUserTable
 			// 
 			// PrintDocument
 			// 
+			this.PrintDocument.BeginPrint += new System.Drawing.Printing.PrintEventHandler(this.PrintDocument_BeginPrint);
 			this.PrintDocument.PrintPage += new System.Drawing.Printing.PrintPageEventHandler(this.PrintDocument_PrintPage);
 			// 
 			// PageSetupDialog
@@ -749,7 +750,7 @@ namespace ExampleForUsingUserTable
 				// above MaxColumn is rejected with a message.
 				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn)
 				{
-					MessageBox.Show("Column with this column ID doesn//t exist.");
+					MessageBox.Show("Column with this column ID doesn't exist.");
 					return;
 				}
 			}
@@ -774,7 +775,7 @@ namespace ExampleForUsingUserTable
 			{
 				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn)
 				{
-					MessageBox.Show("Column with this column ID doesn//t exist.");
+					MessageBox.Show("Column with this column ID doesn't exist.");
 					return;
 				}
 			}
@@ -791,7 +792,7 @@ namespace ExampleForUsingUserTable
 		{
 			if (optPreferColumn.Checked)
 			{
-				ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.prefer_column;
+				ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.PreferColumn;
 				// The two priority radio buttons sit in different group boxes, so Windows Forms
 				// does not make them exclusive. The other one is cleared by hand. Its own handler
 				// does nothing when it becomes unchecked.
@@ -826,7 +827,7 @@ namespace ExampleForUsingUserTable
 			{
 				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow)
 				{
-					MessageBox.Show("Row with this row ID doesn//t exist.");
+					MessageBox.Show("Row with this row ID doesn't exist.");
 					return;
 				}
 			}
@@ -849,7 +850,7 @@ namespace ExampleForUsingUserTable
 			{
 				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow)
 				{
-					MessageBox.Show("Row with this row ID doesn//t exist.");
+					MessageBox.Show("Row with this row ID doesn't exist.");
 					return;
 				}
 			} catch (FormatException)
@@ -864,7 +865,7 @@ namespace ExampleForUsingUserTable
 		{
 			if (optPreferRow.Checked)
 			{
-				ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.prefer_row;
+				ustExample.DefaultValuePriority = ABTools.UserControls.UserTable.enumDefaultValuePriority.PreferRow;
 				// This is the same manual exclusion as in optPreferColumn_CheckedChanged, but in
 				// the other direction.
 				optPreferColumn.Checked = false;
@@ -900,7 +901,7 @@ namespace ExampleForUsingUserTable
 				// either one reaches the FormatException handler.
 				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow)
 				{
-					MessageBox.Show("Field with this column and row ID doesn//t exist.");
+					MessageBox.Show("Field with this column and row ID doesn't exist.");
 					return;
 				}
 			}
@@ -926,7 +927,7 @@ namespace ExampleForUsingUserTable
 			{
 				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow)
 				{
-					MessageBox.Show("Field with this column and row ID doesn//t exist.");
+					MessageBox.Show("Field with this column and row ID doesn't exist.");
 					return;
 				}
 			}
@@ -953,7 +954,7 @@ namespace ExampleForUsingUserTable
 				PrintDocument.Print();
 		}
 
-		private void PrintDocument_BeginPrint(object sender, System.Drawing.Printing.PrintPageEventArgs e)
+		private void PrintDocument_BeginPrint(object sender, System.Drawing.Printing.PrintEventArgs e)
 		{
 			intPrintPosX = 0;
 			intPrintPosY = 0;
