@@ -193,7 +193,10 @@ Public Class UserTable
         Dim intLastColumn As Int32 = LastFitting(lstColumnWidths, column, bounds.Width)
         Dim intLastRow As Int32 = LastFitting(lstRowHeights, row, bounds.Height)
 
-        DrawCells(g, bounds.Location, column, row, intLastColumn, intLastRow)
+        ' Drawn through a bitmap: Mono misplaces text drawn straight onto a printer page.
+        Using bmpPart As Bitmap = Render(column, row, intLastColumn, intLastRow)
+            g.DrawImage(bmpPart, New Rectangle(bounds.Location, bmpPart.Size))
+        End Using
         If intLastColumn < MaxColumn Then
             column = intLastColumn + 1
         ElseIf intLastRow < MaxRow Then
@@ -209,18 +212,28 @@ Public Class UserTable
     ''' Saves the whole table, with its grid lines, as an image; an empty table gives a 1×1 image.
     ''' </summary>
     Public Sub saveTable(ByVal fileName As String, ByVal format As ImageFormat)
-        Using bmpTable As New Bitmap(lstColumnWidths.Sum() + 1, lstRowHeights.Sum() + 1)
-            Using g As Graphics = Graphics.FromImage(bmpTable)
-                g.Clear(BackColor)
-                DrawCells(g, Point.Empty, 0, 0, MaxColumn, MaxRow)
-            End Using
+        Using bmpTable As Bitmap = Render(0, 0, MaxColumn, MaxRow)
             bmpTable.Save(fileName, format)
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The cells from (firstColumn, firstRow) to (lastColumn, lastRow), with their grid lines, in a bitmap
+    ''' of their size.
+    ''' </summary>
+    Private Function Render(ByVal firstColumn As Int32, ByVal firstRow As Int32, ByVal lastColumn As Int32, ByVal lastRow As Int32) As Bitmap
+        Dim bmpPart As New Bitmap(lstColumnWidths.GetRange(firstColumn, lastColumn - firstColumn + 1).Sum() + 1, lstRowHeights.GetRange(firstRow, lastRow - firstRow + 1).Sum() + 1)
+
+        Using g As Graphics = Graphics.FromImage(bmpPart)
+            g.Clear(BackColor)
+            DrawCells(g, firstColumn, firstRow, lastColumn, lastRow)
+        End Using
+        Return bmpPart
+    End Function
+
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        DrawCells(e.Graphics, Point.Empty, 0, 0, MaxColumn, MaxRow)
+        DrawCells(e.Graphics, 0, 0, MaxColumn, MaxRow)
     End Sub
 
     Private Sub Changed()
@@ -229,22 +242,21 @@ Public Class UserTable
 
     ''' <summary>
     ''' The one drawing routine for screen, printing and saving: the cells from (firstColumn, firstRow)
-    ''' to (lastColumn, lastRow), with the first at ptOrigin.
+    ''' to (lastColumn, lastRow), with the first at the top-left corner.
     ''' </summary>
-    Private Sub DrawCells(ByVal g As Graphics, ByVal ptOrigin As Point, ByVal firstColumn As Int32, ByVal firstRow As Int32, ByVal lastColumn As Int32, ByVal lastRow As Int32)
-        Dim intTop As Int32 = ptOrigin.Y
+    Private Sub DrawCells(ByVal g As Graphics, ByVal firstColumn As Int32, ByVal firstRow As Int32, ByVal lastColumn As Int32, ByVal lastRow As Int32)
+        Dim intTop As Int32 = 0
 
-        ' Text isn't clipped to its cell: clipped text is lost on Mono's printer pages.
-        Using penGrid As New Pen(clrGridColor), sfText As New StringFormat(StringFormatFlags.NoClip)
+        Using penGrid As New Pen(clrGridColor)
             For intRow As Int32 = firstRow To lastRow
-                Dim intLeft As Int32 = ptOrigin.X
+                Dim intLeft As Int32 = 0
                 For intColumn As Int32 = firstColumn To lastColumn
                     Dim rctCell As New Rectangle(intLeft, intTop, lstColumnWidths(intColumn), lstRowHeights(intRow))
                     Dim udtField As structField = Shown(intColumn, intRow)
 
                     Using brBack As New SolidBrush(udtField.Backcolor), brText As New SolidBrush(udtField.Text.Color)
                         g.FillRectangle(brBack, rctCell)
-                        g.DrawString(udtField.Text.Text, If(udtField.Text.Font, Font), brText, rctCell, sfText)
+                        g.DrawString(udtField.Text.Text, If(udtField.Text.Font, Font), brText, rctCell)
                     End Using
                     g.DrawRectangle(penGrid, rctCell)
                     intLeft += rctCell.Width
