@@ -223,7 +223,7 @@ Public Class JobTests
 
                 Assert.Equal(CInt(Math.Ceiling(20 / columnsPerPage) * Math.Ceiling(40 / rowsPerPage)), pages.Length)
                 Assert.Equal(Color.Yellow.ToArgb(), bmpFirst.GetPixel(rctBounds.Left + 45, rctBounds.Top + 25).ToArgb())
-                Assert.Equal(Color.Red.ToArgb(), bmpLast.GetPixel(rctBounds.Left + (19 Mod columnsPerPage) * 50 + 45, rctBounds.Top + (39 Mod rowsPerPage) * 30 + 25).ToArgb())
+                Assert.Equal(Color.Red.ToArgb(), bmpLast.GetPixel(rctBounds.Left + (19 Mod columnsPerPage) * Window.FIELD_WIDTH + 45, rctBounds.Top + (39 Mod rowsPerPage) * Window.FIELD_HEIGHT + 25).ToArgb())
             Next
         End Using
     End Sub
