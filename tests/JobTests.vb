@@ -35,11 +35,18 @@ Public Class JobTests
                End Sub
     End Function
 
+    ''' <summary>
+    ''' Sets the value of one group (GDV, DCV, DRV or FV) in that back colour, at the index its boxes hold.
+    ''' </summary>
+    Private Shared Sub SetValue(ByVal w As Window, ByVal prefix As String, ByVal backcolor As Color)
+        w.Style("txt" & prefix & "Value", prefix, backcolor, Color.Black)
+        w.Click("cmd" & prefix & "Set")
+    End Sub
+
     Private Shared Sub SetField(ByVal w As Window, ByVal column As Int32, ByVal row As Int32, ByVal backcolor As Color)
         w.Type("txtFVPosX", column.ToString())
         w.Type("txtFVPosY", row.ToString())
-        w.Style("txtFVValue", "F", backcolor, Color.Black)
-        w.Click("cmdFVSet")
+        SetValue(w, "FV", backcolor)
     End Sub
 
     <Theory, MemberData(NameOf(Windows))>
@@ -131,11 +138,9 @@ Public Class JobTests
     Public Sub DefaultColumnValueShowsInItsColumnOverTheGlobalDefault(ByVal windowType As Type)
         Using w As New Window(windowType)
             w.Grow(2, 2)
-            w.Style("txtGDVValue", "G", Color.Yellow, Color.Black)
-            w.Click("cmdGDVSet")
+            SetValue(w, "GDV", Color.Yellow)
             w.Type("txtDCVPosX", "1")
-            w.Style("txtDCVValue", "C", Color.Lime, Color.Black)
-            w.Click("cmdDCVSet")
+            SetValue(w, "DCV", Color.Lime)
             Assert.Contains(Color.Lime.ToArgb(), w.Cell(1, 1))
             Assert.Contains(Color.Yellow.ToArgb(), w.Cell(0, 1))
             w.Click("cmdDCVUnset")
@@ -147,11 +152,9 @@ Public Class JobTests
     Public Sub DefaultRowValueShowsInItsRowOverTheGlobalDefault(ByVal windowType As Type)
         Using w As New Window(windowType)
             w.Grow(2, 2)
-            w.Style("txtGDVValue", "G", Color.Yellow, Color.Black)
-            w.Click("cmdGDVSet")
+            SetValue(w, "GDV", Color.Yellow)
             w.Type("txtDRVPosY", "1")
-            w.Style("txtDRVValue", "R", Color.Cyan, Color.Black)
-            w.Click("cmdDRVSet")
+            SetValue(w, "DRV", Color.Cyan)
             Assert.Contains(Color.Cyan.ToArgb(), w.Cell(1, 1))
             Assert.Contains(Color.Yellow.ToArgb(), w.Cell(1, 0))
             w.Click("cmdDRVUnset")
@@ -166,10 +169,8 @@ Public Class JobTests
             Dim optPreferRow As RadioButton = w.Find(Of RadioButton)("optPreferRow")
 
             w.Grow(1, 1)
-            w.Style("txtDCVValue", "C", Color.Lime, Color.Black)
-            w.Click("cmdDCVSet")
-            w.Style("txtDRVValue", "R", Color.Cyan, Color.Black)
-            w.Click("cmdDRVSet")
+            SetValue(w, "DCV", Color.Lime)
+            SetValue(w, "DRV", Color.Cyan)
             Assert.Contains(Color.Lime.ToArgb(), w.Cell(0, 0))
             w.Click("optPreferRow")
             Assert.Contains(Color.Cyan.ToArgb(), w.Cell(0, 0))
@@ -184,14 +185,11 @@ Public Class JobTests
     Public Sub FieldValueShowsInItsCellOverEveryDefault(ByVal windowType As Type)
         Using w As New Window(windowType)
             w.Grow(2, 2)
-            w.Style("txtGDVValue", "G", Color.Yellow, Color.Black)
-            w.Click("cmdGDVSet")
+            SetValue(w, "GDV", Color.Yellow)
             w.Type("txtDCVPosX", "1")
-            w.Style("txtDCVValue", "C", Color.Lime, Color.Black)
-            w.Click("cmdDCVSet")
+            SetValue(w, "DCV", Color.Lime)
             w.Type("txtDRVPosY", "1")
-            w.Style("txtDRVValue", "R", Color.Cyan, Color.Black)
-            w.Click("cmdDRVSet")
+            SetValue(w, "DRV", Color.Cyan)
             SetField(w, 1, 1, Color.Red)
             Assert.Contains(Color.Red.ToArgb(), w.Cell(1, 1))
             Assert.Contains(Color.Lime.ToArgb(), w.Cell(1, 0))
