@@ -747,8 +747,8 @@ namespace ExampleForUsingUserTable
 			try
 			{
 				// Text that is not a number ends up in the FormatException handler below. An index
-				// above MaxColumn is rejected with a message.
-				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn)
+				// below 0 or above MaxColumn is rejected with a message.
+				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn | int.Parse(txtDCVPosX.Text) < 0)
 				{
 					MessageBox.Show("Column with this column ID doesn't exist.");
 					return;
@@ -773,7 +773,7 @@ namespace ExampleForUsingUserTable
 		{
 			try
 			{
-				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn)
+				if (int.Parse(txtDCVPosX.Text) > ustExample.MaxColumn | int.Parse(txtDCVPosX.Text) < 0)
 				{
 					MessageBox.Show("Column with this column ID doesn't exist.");
 					return;
@@ -825,7 +825,7 @@ namespace ExampleForUsingUserTable
 		{
 			try
 			{
-				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow)
+				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow | int.Parse(txtDRVPosY.Text) < 0)
 				{
 					MessageBox.Show("Row with this row ID doesn't exist.");
 					return;
@@ -848,7 +848,7 @@ namespace ExampleForUsingUserTable
 		{
 			try
 			{
-				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow)
+				if (int.Parse(txtDRVPosY.Text) > ustExample.MaxRow | int.Parse(txtDRVPosY.Text) < 0)
 				{
 					MessageBox.Show("Row with this row ID doesn't exist.");
 					return;
@@ -899,7 +899,7 @@ namespace ExampleForUsingUserTable
 			{
 				// The single | evaluates both sides, so both boxes are always parsed. Bad text in
 				// either one reaches the FormatException handler.
-				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow)
+				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow | int.Parse(txtFVPosX.Text) < 0 | int.Parse(txtFVPosY.Text) < 0)
 				{
 					MessageBox.Show("Field with this column and row ID doesn't exist.");
 					return;
@@ -925,7 +925,7 @@ namespace ExampleForUsingUserTable
 		{
 			try
 			{
-				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow)
+				if (int.Parse(txtFVPosX.Text) > ustExample.MaxColumn | int.Parse(txtFVPosY.Text) > ustExample.MaxRow | int.Parse(txtFVPosX.Text) < 0 | int.Parse(txtFVPosY.Text) < 0)
 				{
 					MessageBox.Show("Field with this column and row ID doesn't exist.");
 					return;
@@ -948,8 +948,9 @@ namespace ExampleForUsingUserTable
 
 		private void cmdPrintTable_Click(object sender, System.EventArgs e)
 		{
-			PrintDialog.ShowDialog();
-			// Printing starts only if the page setup dialog is confirmed.
+			if (PrintDialog.ShowDialog() != DialogResult.OK)
+				return;
+			// Printing starts only if the page setup dialog is confirmed too.
 			if (PageSetupDialog.ShowDialog() == DialogResult.OK)
 				PrintDocument.Print();
 		}
@@ -978,17 +979,17 @@ namespace ExampleForUsingUserTable
 			if (dlg.ShowDialog() == DialogResult.OK)
 			{
 				System.Drawing.Imaging.ImageFormat tmpFormat;
-				// The extension is compared exactly. Any other extension, including different
-				// letter case, falls through to BMP.
-				if (System.IO.Path.GetExtension(dlg.FileName) == ".bmp")
+				// The extension is compared in lower case. Any other extension falls through to
+				// BMP.
+				if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".bmp")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Bmp;
-				else if (System.IO.Path.GetExtension(dlg.FileName) == ".gif")
+				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".gif")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Gif;
-				else if (System.IO.Path.GetExtension(dlg.FileName) == ".jpeg" || System.IO.Path.GetExtension(dlg.FileName) == ".jpg")
+				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".jpeg" || System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".jpg")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Jpeg;
-				else if (System.IO.Path.GetExtension(dlg.FileName) == ".png")
+				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".png")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Png;
-				else if (System.IO.Path.GetExtension(dlg.FileName) == ".tiff" || System.IO.Path.GetExtension(dlg.FileName) == ".tif")
+				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".tiff" || System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".tif")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Tiff;
 				else
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Bmp;

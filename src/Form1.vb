@@ -138,7 +138,7 @@ Public Class Form1
         Try
             ' CInt throws InvalidCastException for text that is not a number. A number with a
             ' fraction is rounded, so "2.5" gives column 2.
-            If CInt(txtDCVPosX.Text) > ustExample.MaxColumn Then
+            If CInt(txtDCVPosX.Text) > ustExample.MaxColumn Or CInt(txtDCVPosX.Text) < 0 Then
 
                 MessageBox.Show("Column with this column ID doesn't exist.")
                 Exit Sub
@@ -163,7 +163,7 @@ Public Class Form1
 
     Private Sub cmdDCVUnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDCVUnset.Click
         Try
-            If CInt(txtDCVPosX.Text) > ustExample.MaxColumn Then
+            If CInt(txtDCVPosX.Text) > ustExample.MaxColumn Or CInt(txtDCVPosX.Text) < 0 Then
 
                 MessageBox.Show("Column with this column ID doesn't exist.")
                 Exit Sub
@@ -223,7 +223,7 @@ Public Class Form1
 
         Try
             ' Same checks as for columns, against MaxRow instead of MaxColumn.
-            If CInt(txtDRVPosY.Text) > ustExample.MaxRow Then
+            If CInt(txtDRVPosY.Text) > ustExample.MaxRow Or CInt(txtDRVPosY.Text) < 0 Then
 
                 MessageBox.Show("Row with this row ID doesn't exist.")
 
@@ -248,7 +248,7 @@ Public Class Form1
 
     Private Sub cmdDRVUnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDRVUnset.Click
         Try
-            If CInt(txtDRVPosY.Text) > ustExample.MaxRow Then
+            If CInt(txtDRVPosY.Text) > ustExample.MaxRow Or CInt(txtDRVPosY.Text) < 0 Then
 
                 MessageBox.Show("Row with this row ID doesn't exist.")
 
@@ -307,7 +307,7 @@ Public Class Form1
         Try
             ' Or does not short-circuit, so both texts are always parsed and a bad row text is
             ' caught even when the column is out of range.
-            If CInt(txtFVPosX.Text) > ustExample.MaxColumn Or CInt(txtFVPosY.Text) > ustExample.MaxRow Then
+            If CInt(txtFVPosX.Text) > ustExample.MaxColumn Or CInt(txtFVPosY.Text) > ustExample.MaxRow Or CInt(txtFVPosX.Text) < 0 Or CInt(txtFVPosY.Text) < 0 Then
 
                 MessageBox.Show("Field with this column and row ID doesn't exist.")
 
@@ -333,7 +333,7 @@ Public Class Form1
 
     Private Sub cmdFVUnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFVUnset.Click
         Try
-            If CInt(txtFVPosX.Text) > ustExample.MaxColumn Or CInt(txtFVPosY.Text) > ustExample.MaxRow Then
+            If CInt(txtFVPosX.Text) > ustExample.MaxColumn Or CInt(txtFVPosY.Text) > ustExample.MaxRow Or CInt(txtFVPosX.Text) < 0 Or CInt(txtFVPosY.Text) < 0 Then
 
                 MessageBox.Show("Field with this column and row ID doesn't exist.")
 
@@ -356,7 +356,9 @@ Public Class Form1
         Me.PrintDialog.Document = Me.PrintDocument
         Me.PageSetupDialog.Document = Me.PrintDocument
 
-        PrintDialog.ShowDialog()
+        If PrintDialog.ShowDialog <> DialogResult.OK Then
+            Exit Sub
+        End If
 
         If PageSetupDialog.ShowDialog = DialogResult.OK Then
             Me.PrintDocument.Print()
@@ -393,8 +395,8 @@ Public Class Form1
         If sfShow.ShowDialog = DialogResult.OK Then
 
             ' GetExtension returns the extension with its leading dot, for example ".png", which
-            ' is the form compared below.
-            strExt = System.IO.Path.GetExtension(sfShow.FileName)
+            ' is the form compared below, in lower case.
+            strExt = System.IO.Path.GetExtension(sfShow.FileName).ToLowerInvariant()
 
             If strExt = ".bmp" Then
                 enumImageFormat = Drawing.Imaging.ImageFormat.Bmp

@@ -208,6 +208,9 @@ Public Class JobTests
             SetField(w, 0, 0, Color.Yellow)
             SetField(w, 19, 39, Color.Red)
             AddHandler document.PrintPage, Sub(sender, e) rctBounds = e.MarginBounds
+            document.PrintController = New Printing.PreviewPrintController
+            w.Click("cmdPrintTable", Sub(dialog) Window.Press(dialog, "Cancel"))
+            Assert.True(rctBounds.IsEmpty)
             For intPrint As Int32 = 1 To 2
                 Dim preview As New Printing.PreviewPrintController
                 document.PrintController = preview

@@ -26,7 +26,7 @@ Public Class Window
     End Property
 
     ''' <summary>
-    ''' Clicks the button; each dialog it opens gets the next answer, each message box OK. Returns
+    ''' Clicks the button; each dialog it opens gets the next answer, then OK, each message box OK. Returns
     ''' the texts of the message boxes.
     ''' </summary>
     Public Function Click(ByVal button As String, ByVal ParamArray answers As Action(Of Form)()) As List(Of String)
@@ -45,7 +45,7 @@ Public Class Window
                         ElseIf queAnswers.Count > 0 Then
                             queAnswers.Dequeue()(dialog)
                         Else
-                            Press(dialog, "Cancel")
+                            Press(dialog, "OK")
                         End If
                     Next
                 End Sub
