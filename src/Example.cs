@@ -981,15 +981,16 @@ namespace ExampleForUsingUserTable
 				System.Drawing.Imaging.ImageFormat tmpFormat;
 				// The extension is compared in lower case. Any other extension falls through to
 				// BMP.
-				if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".bmp")
+				string tmpExt = System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant();
+				if (tmpExt == ".bmp")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Bmp;
-				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".gif")
+				else if (tmpExt == ".gif")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Gif;
-				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".jpeg" || System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".jpg")
+				else if (tmpExt == ".jpeg" || tmpExt == ".jpg")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Jpeg;
-				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".png")
+				else if (tmpExt == ".png")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Png;
-				else if (System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".tiff" || System.IO.Path.GetExtension(dlg.FileName).ToLowerInvariant() == ".tif")
+				else if (tmpExt == ".tiff" || tmpExt == ".tif")
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Tiff;
 				else
 					tmpFormat = System.Drawing.Imaging.ImageFormat.Bmp;
