@@ -39,7 +39,7 @@ namespace ExampleForUsingUserTable
 		internal System.Windows.Forms.TextBox txtDCVValue;
 		internal System.Windows.Forms.Label lblFVPosY;
 		internal System.Windows.Forms.TextBox txtDCVPosX;
-		internal System.Windows.Forms.GroupBox GroupBox1;
+		internal System.Windows.Forms.GroupBox grpDCV;
 		internal System.Windows.Forms.Button cmdGDVFont;
 		internal System.Windows.Forms.Button cmdGDVUnset;
 		internal System.Windows.Forms.Button cmdRemoveColumn;
@@ -53,7 +53,7 @@ namespace ExampleForUsingUserTable
 		internal System.Windows.Forms.Button cmdGDVBackcolor;
 		internal System.Windows.Forms.Button cmdFVBackcolor;
 		internal System.Windows.Forms.GroupBox grpFV;
-		internal System.Windows.Forms.GroupBox gprGDV;
+		internal System.Windows.Forms.GroupBox grpGDV;
 		internal System.Windows.Forms.TextBox txtGDVValue;
 		internal System.Windows.Forms.Button cmdRemoveRow;
 		internal System.Windows.Forms.Button cmdAddColumn;
@@ -124,7 +124,7 @@ namespace ExampleForUsingUserTable
 			this.txtDCVValue = new System.Windows.Forms.TextBox();
 			this.lblFVPosY = new System.Windows.Forms.Label();
 			this.txtDCVPosX = new System.Windows.Forms.TextBox();
-			this.GroupBox1 = new System.Windows.Forms.GroupBox();
+			this.grpDCV = new System.Windows.Forms.GroupBox();
 			this.cmdGDVFont = new System.Windows.Forms.Button();
 			this.cmdGDVUnset = new System.Windows.Forms.Button();
 			this.cmdRemoveColumn = new System.Windows.Forms.Button();
@@ -138,7 +138,7 @@ namespace ExampleForUsingUserTable
 			this.cmdGDVBackcolor = new System.Windows.Forms.Button();
 			this.cmdFVBackcolor = new System.Windows.Forms.Button();
 			this.grpFV = new System.Windows.Forms.GroupBox();
-			this.gprGDV = new System.Windows.Forms.GroupBox();
+			this.grpGDV = new System.Windows.Forms.GroupBox();
 			this.txtGDVValue = new System.Windows.Forms.TextBox();
 			this.cmdRemoveRow = new System.Windows.Forms.Button();
 			this.cmdAddColumn = new System.Windows.Forms.Button();
@@ -150,9 +150,9 @@ namespace ExampleForUsingUserTable
 			this.cmdSaveTable = new System.Windows.Forms.Button();
 			this.cmdPrintTable = new System.Windows.Forms.Button();
 			this.grpDRV.SuspendLayout();
-			this.GroupBox1.SuspendLayout();
+			this.grpDCV.SuspendLayout();
 			this.grpFV.SuspendLayout();
-			this.gprGDV.SuspendLayout();
+			this.grpGDV.SuspendLayout();
 			this.SuspendLayout();
 			// 
 			// cmdDRVUnset
@@ -370,23 +370,23 @@ namespace ExampleForUsingUserTable
 			this.txtDCVPosX.TabIndex = 21;
 			this.txtDCVPosX.Text = "0";
 			// 
-			// GroupBox1
+			// grpDCV
 			// 
-			this.GroupBox1.Controls.Add(this.cmdDCVUnset);
-			this.GroupBox1.Controls.Add(this.optPreferColumn);
-			this.GroupBox1.Controls.Add(this.cmdDCVFont);
-			this.GroupBox1.Controls.Add(this.lblDCVPosX);
-			this.GroupBox1.Controls.Add(this.cmdDCVSet);
-			this.GroupBox1.Controls.Add(this.cmdDCVTextcolor);
-			this.GroupBox1.Controls.Add(this.cmdDCVBackcolor);
-			this.GroupBox1.Controls.Add(this.txtDCVPosX);
-			this.GroupBox1.Controls.Add(this.txtDCVValue);
-			this.GroupBox1.Location = new System.Drawing.Point(16, 168);
-			this.GroupBox1.Name = "GroupBox1";
-			this.GroupBox1.Size = new System.Drawing.Size(240, 104);
-			this.GroupBox1.TabIndex = 42;
-			this.GroupBox1.TabStop = false;
-			this.GroupBox1.Text = "Default column value";
+			this.grpDCV.Controls.Add(this.cmdDCVUnset);
+			this.grpDCV.Controls.Add(this.optPreferColumn);
+			this.grpDCV.Controls.Add(this.cmdDCVFont);
+			this.grpDCV.Controls.Add(this.lblDCVPosX);
+			this.grpDCV.Controls.Add(this.cmdDCVSet);
+			this.grpDCV.Controls.Add(this.cmdDCVTextcolor);
+			this.grpDCV.Controls.Add(this.cmdDCVBackcolor);
+			this.grpDCV.Controls.Add(this.txtDCVPosX);
+			this.grpDCV.Controls.Add(this.txtDCVValue);
+			this.grpDCV.Location = new System.Drawing.Point(16, 168);
+			this.grpDCV.Name = "grpDCV";
+			this.grpDCV.Size = new System.Drawing.Size(240, 104);
+			this.grpDCV.TabIndex = 42;
+			this.grpDCV.TabStop = false;
+			this.grpDCV.Text = "Default column value";
 			// 
 			// cmdGDVFont
 			// 
@@ -512,20 +512,20 @@ namespace ExampleForUsingUserTable
 			this.grpFV.TabStop = false;
 			this.grpFV.Text = "Field value";
 			// 
-			// gprGDV
+			// grpGDV
 			// 
-			this.gprGDV.Controls.Add(this.cmdGDVUnset);
-			this.gprGDV.Controls.Add(this.cmdGDVFont);
-			this.gprGDV.Controls.Add(this.cmdGDVSet);
-			this.gprGDV.Controls.Add(this.cmdGDVTextcolor);
-			this.gprGDV.Controls.Add(this.cmdGDVBackcolor);
-			this.gprGDV.Controls.Add(this.txtGDVValue);
-			this.gprGDV.Location = new System.Drawing.Point(16, 80);
-			this.gprGDV.Name = "gprGDV";
-			this.gprGDV.Size = new System.Drawing.Size(240, 80);
-			this.gprGDV.TabIndex = 41;
-			this.gprGDV.TabStop = false;
-			this.gprGDV.Text = "Global default value";
+			this.grpGDV.Controls.Add(this.cmdGDVUnset);
+			this.grpGDV.Controls.Add(this.cmdGDVFont);
+			this.grpGDV.Controls.Add(this.cmdGDVSet);
+			this.grpGDV.Controls.Add(this.cmdGDVTextcolor);
+			this.grpGDV.Controls.Add(this.cmdGDVBackcolor);
+			this.grpGDV.Controls.Add(this.txtGDVValue);
+			this.grpGDV.Location = new System.Drawing.Point(16, 80);
+			this.grpGDV.Name = "grpGDV";
+			this.grpGDV.Size = new System.Drawing.Size(240, 80);
+			this.grpGDV.TabIndex = 41;
+			this.grpGDV.TabStop = false;
+			this.grpGDV.Text = "Global default value";
 			// 
 			// txtGDVValue
 			// 
@@ -612,10 +612,10 @@ namespace ExampleForUsingUserTable
 			this.Controls.Add(this.cmdPrintTable);
 			this.Controls.Add(this.ustExample);
 			this.Controls.Add(this.grpDRV);
-			this.Controls.Add(this.GroupBox1);
+			this.Controls.Add(this.grpDCV);
 			this.Controls.Add(this.cmdRemoveColumn);
 			this.Controls.Add(this.grpFV);
-			this.Controls.Add(this.gprGDV);
+			this.Controls.Add(this.grpGDV);
 			this.Controls.Add(this.cmdRemoveRow);
 			this.Controls.Add(this.cmdAddColumn);
 			this.Controls.Add(this.cmdAddRow);
@@ -624,9 +624,9 @@ namespace ExampleForUsingUserTable
 			this.Name = "Example";
 			this.Text = "Example for using UserTable ActiveX control from component-vendor.example";
 			this.grpDRV.ResumeLayout(false);
-			this.GroupBox1.ResumeLayout(false);
+			this.grpDCV.ResumeLayout(false);
 			this.grpFV.ResumeLayout(false);
-			this.gprGDV.ResumeLayout(false);
+			this.grpGDV.ResumeLayout(false);
 			this.ResumeLayout(false);
 
 		}

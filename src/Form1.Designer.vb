@@ -40,14 +40,14 @@ Partial Class Form1
         Me.cmdFVFont = New System.Windows.Forms.Button
         Me.lblFVPosY = New System.Windows.Forms.Label
         Me.lblFVPosX = New System.Windows.Forms.Label
-        Me.gprGDV = New System.Windows.Forms.GroupBox
+        Me.grpGDV = New System.Windows.Forms.GroupBox
         Me.cmdGDVUnset = New System.Windows.Forms.Button
         Me.cmdGDVFont = New System.Windows.Forms.Button
         Me.cmdGDVSet = New System.Windows.Forms.Button
         Me.cmdGDVTextcolor = New System.Windows.Forms.Button
         Me.cmdGDVBackcolor = New System.Windows.Forms.Button
         Me.txtGDVValue = New System.Windows.Forms.TextBox
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grpDCV = New System.Windows.Forms.GroupBox
         Me.cmdDCVUnset = New System.Windows.Forms.Button
         Me.optPreferColumn = New System.Windows.Forms.RadioButton
         Me.cmdDCVFont = New System.Windows.Forms.Button
@@ -73,8 +73,8 @@ Partial Class Form1
         Me.PrintDocument = New System.Drawing.Printing.PrintDocument
         Me.PageSetupDialog = New System.Windows.Forms.PageSetupDialog
         Me.grpFV.SuspendLayout()
-        Me.gprGDV.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.grpGDV.SuspendLayout()
+        Me.grpDCV.SuspendLayout()
         Me.grpDRV.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -222,20 +222,20 @@ Partial Class Form1
         Me.lblFVPosX.TabIndex = 34
         Me.lblFVPosX.Text = "Column (X):"
         '
-        'gprGDV
+        'grpGDV
         '
-        Me.gprGDV.Controls.Add(Me.cmdGDVUnset)
-        Me.gprGDV.Controls.Add(Me.cmdGDVFont)
-        Me.gprGDV.Controls.Add(Me.cmdGDVSet)
-        Me.gprGDV.Controls.Add(Me.cmdGDVTextcolor)
-        Me.gprGDV.Controls.Add(Me.cmdGDVBackcolor)
-        Me.gprGDV.Controls.Add(Me.txtGDVValue)
-        Me.gprGDV.Location = New System.Drawing.Point(16, 80)
-        Me.gprGDV.Name = "gprGDV"
-        Me.gprGDV.Size = New System.Drawing.Size(240, 80)
-        Me.gprGDV.TabIndex = 33
-        Me.gprGDV.TabStop = False
-        Me.gprGDV.Text = "Global default value"
+        Me.grpGDV.Controls.Add(Me.cmdGDVUnset)
+        Me.grpGDV.Controls.Add(Me.cmdGDVFont)
+        Me.grpGDV.Controls.Add(Me.cmdGDVSet)
+        Me.grpGDV.Controls.Add(Me.cmdGDVTextcolor)
+        Me.grpGDV.Controls.Add(Me.cmdGDVBackcolor)
+        Me.grpGDV.Controls.Add(Me.txtGDVValue)
+        Me.grpGDV.Location = New System.Drawing.Point(16, 80)
+        Me.grpGDV.Name = "grpGDV"
+        Me.grpGDV.Size = New System.Drawing.Size(240, 80)
+        Me.grpGDV.TabIndex = 33
+        Me.grpGDV.TabStop = False
+        Me.grpGDV.Text = "Global default value"
         '
         'cmdGDVUnset
         '
@@ -285,23 +285,23 @@ Partial Class Form1
         Me.txtGDVValue.TabIndex = 20
         Me.txtGDVValue.Text = ""
         '
-        'GroupBox1
+        'grpDCV
         '
-        Me.GroupBox1.Controls.Add(Me.cmdDCVUnset)
-        Me.GroupBox1.Controls.Add(Me.optPreferColumn)
-        Me.GroupBox1.Controls.Add(Me.cmdDCVFont)
-        Me.GroupBox1.Controls.Add(Me.lblDCVPosX)
-        Me.GroupBox1.Controls.Add(Me.cmdDCVSet)
-        Me.GroupBox1.Controls.Add(Me.cmdDCVTextcolor)
-        Me.GroupBox1.Controls.Add(Me.cmdDCVBackcolor)
-        Me.GroupBox1.Controls.Add(Me.txtDCVPosX)
-        Me.GroupBox1.Controls.Add(Me.txtDCVValue)
-        Me.GroupBox1.Location = New System.Drawing.Point(16, 168)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(240, 104)
-        Me.GroupBox1.TabIndex = 34
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Default column value"
+        Me.grpDCV.Controls.Add(Me.cmdDCVUnset)
+        Me.grpDCV.Controls.Add(Me.optPreferColumn)
+        Me.grpDCV.Controls.Add(Me.cmdDCVFont)
+        Me.grpDCV.Controls.Add(Me.lblDCVPosX)
+        Me.grpDCV.Controls.Add(Me.cmdDCVSet)
+        Me.grpDCV.Controls.Add(Me.cmdDCVTextcolor)
+        Me.grpDCV.Controls.Add(Me.cmdDCVBackcolor)
+        Me.grpDCV.Controls.Add(Me.txtDCVPosX)
+        Me.grpDCV.Controls.Add(Me.txtDCVValue)
+        Me.grpDCV.Location = New System.Drawing.Point(16, 168)
+        Me.grpDCV.Name = "grpDCV"
+        Me.grpDCV.Size = New System.Drawing.Size(240, 104)
+        Me.grpDCV.TabIndex = 34
+        Me.grpDCV.TabStop = False
+        Me.grpDCV.Text = "Default column value"
         '
         'cmdDCVUnset
         '
@@ -493,8 +493,8 @@ Partial Class Form1
         Me.Controls.Add(Me.cmdSaveTable)
         Me.Controls.Add(Me.cmdPrintTable)
         Me.Controls.Add(Me.grpDRV)
-        Me.Controls.Add(Me.GroupBox1)
-        Me.Controls.Add(Me.gprGDV)
+        Me.Controls.Add(Me.grpDCV)
+        Me.Controls.Add(Me.grpGDV)
         Me.Controls.Add(Me.grpFV)
         Me.Controls.Add(Me.cmdRemoveColumn)
         Me.Controls.Add(Me.cmdRemoveRow)
@@ -506,8 +506,8 @@ Partial Class Form1
         Me.Name = "Form1"
         Me.Text = "Example for using UserTable ActiveX control from controls-vendor.example"
         Me.grpFV.ResumeLayout(False)
-        Me.gprGDV.ResumeLayout(False)
-        Me.GroupBox1.ResumeLayout(False)
+        Me.grpGDV.ResumeLayout(False)
+        Me.grpDCV.ResumeLayout(False)
         Me.grpDRV.ResumeLayout(False)
         Me.ResumeLayout(False)
 
@@ -527,13 +527,13 @@ Partial Class Form1
     Friend WithEvents lblFVPosY As System.Windows.Forms.Label
     Friend WithEvents lblFVPosX As System.Windows.Forms.Label
     Friend WithEvents cmdFVFont As System.Windows.Forms.Button
-    Friend WithEvents gprGDV As System.Windows.Forms.GroupBox
+    Friend WithEvents grpGDV As System.Windows.Forms.GroupBox
     Friend WithEvents cmdGDVSet As System.Windows.Forms.Button
     Friend WithEvents cmdGDVTextcolor As System.Windows.Forms.Button
     Friend WithEvents cmdGDVBackcolor As System.Windows.Forms.Button
     Friend WithEvents txtGDVValue As System.Windows.Forms.TextBox
     Friend WithEvents cmdGDVFont As System.Windows.Forms.Button
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpDCV As System.Windows.Forms.GroupBox
     Friend WithEvents cmdDCVFont As System.Windows.Forms.Button
     Friend WithEvents lblDCVPosX As System.Windows.Forms.Label
     Friend WithEvents cmdDCVSet As System.Windows.Forms.Button
